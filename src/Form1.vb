@@ -16,6 +16,17 @@ Public Class Form1
 
     End Sub
 
+    Private Shared listeningPorts As New List(Of Integer)
+
+    Public Sub createThread()
+        'one listener a port: saving an edited account asks again for the same port
+        If listeningPorts.Contains(threadport) Then Return
+        listeningPorts.Add(threadport)
+        Dim t As New Thread(AddressOf StartListening)
+        t.IsBackground = True
+        t.Start()
+    End Sub
+
     Function startAllThreads()
         'start all accounts
         Dim filename = "c:\rentador_ap.dat"
@@ -156,7 +167,7 @@ Public Class Form1
 
 
                 'decrypt password
-                Dim sDecryptedPassword As String = DecryptRJ256("YOUR_32_CHAR_DECRYPTION_KEY_HERE", "YOUR_32_CHARACTER_IV_STRING_HERE", smtpPassword)
+                Dim sDecryptedPassword As String = DecryptRJ256("YOUR_32_CHAR_ENCRYPTION_KEY_HERE", "YOUR_32_CHAR_INITIAL_VECTOR_HERE", smtpPassword)
 
                 MailBee.SmtpMail.Smtp.LicenseKey = "YOUR_MAILBEE_LICENSE_KEY"
 
@@ -164,6 +175,7 @@ Public Class Form1
                 Dim SMT As New MailBee.SmtpMail.Smtp
                 Dim SS As MailBee.SmtpMail.SmtpServer
                 SS = New MailBee.SmtpMail.SmtpServer(smtpAdr, smtpUsername, sDecryptedPassword)
+                SS.Port = smtpPort
 
                 If smtpUseTLS = "1" Then
                     SS.SslMode = MailBee.Security.SslStartupMode.UseStartTls
@@ -332,7 +344,7 @@ Public Class Form1
         encryptedText = New System.IO.MemoryStream(inputData)
         DecryptionStream = New System.Security.Cryptography.CryptoStream(encryptedText, Decryptor, System.Security.Cryptography.CryptoStreamMode.Read)
         DecryptionStream.Read(InputByte, 0, InputByte.Length)
-        Return System.Text.Encoding.ASCII.GetString(InputByte)
+        Return System.Text.Encoding.ASCII.GetString(InputByte).TrimEnd(Chr(0))
     End Function
 
     Function EncryptRJ256(ByVal prm_key As String, ByVal prm_iv As String, ByVal prm_text_to_encrypt As String)

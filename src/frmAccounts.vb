@@ -98,8 +98,8 @@ Public Class frmAccounts
         rentador.frmManageAccount.tbSMTP.Text = arr(0)
         rentador.frmManageAccount.tbUsername.Text = arr(1)
 
-        Dim decryptkey As String = "YOUR_32_CHARACTER_ENCRYPTION_KEY"
-        Dim decryptIV As String = "YOUR_32_CHARACTER_ENCRYPTION_IV_"
+        Dim decryptkey As String = "YOUR_32_CHAR_ENCRYPTION_KEY_HERE"
+        Dim decryptIV As String = "YOUR_32_CHAR_INITIAL_VECTOR_HERE"
 
         encryptedpass = arr(2)
         encryptedpass = DecryptRJ256(decryptkey, decryptIV, encryptedpass)
@@ -200,7 +200,7 @@ Public Class frmAccounts
         ReDim fromDecrypt(fromEncrypt.Length)
 
         csDecrypt.Read(fromDecrypt, 0, fromDecrypt.Length)
-        DecryptRJ256 = System.Text.ASCIIEncoding.ASCII.GetString(fromDecrypt)
+        DecryptRJ256 = System.Text.ASCIIEncoding.ASCII.GetString(fromDecrypt).TrimEnd(Chr(0))
 
 
     End Function

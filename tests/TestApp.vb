@@ -1,0 +1,109 @@
+Imports System.Net
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+'Runs the program's forms on one thread with a message loop, as the program does, beside the
+'read-notice stand-in (in this process) and aiosmtpd as the account's SMTP server.
+Public Module TestApp
+    Public Const Email As String = "user@example.com"
+    Public Const Password As String = "pa ss&word"
+    Public Const SmtpPort As Integer = 2525
+    Public ReadOnly Maildir As String = IO.Path.Combine(IO.Path.GetTempPath(), "rentador-tests-" & Guid.NewGuid().ToString("N"))
+    Private ui As Control
+
+    'the program's default form instances, which belong to the UI thread: use them inside Run
+    Friend ReadOnly Property Forms As rentador.My.MyProject.MyForms
+        Get
+            Return rentador.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public Sub Start()
+        If ui IsNot Nothing Then Return
+        ReadNotice.Service.Start({Email, Password})
+        Dim smtp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & SmtpPort & " -c aiosmtpd.handlers.Mailbox " & Maildir) With {.UseShellExecute = False})
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() smtp.Kill()
+        Dim ready As New ManualResetEvent(False)
+        Dim thread As New Thread(Sub()
+                                     ui = New Control()
+                                     ui.CreateControl()
+                                     ready.Set()
+                                     Application.Run()
+                                 End Sub)
+        thread.IsBackground = True
+        thread.Start()
+        ready.WaitOne()
+        WaitFor(Function() IO.Directory.Exists(Maildir), 10)
+    End Sub
+
+    'a clean user: nothing saved, no account list, no form open
+    Public Sub Reset()
+        Start()
+        Run(Sub()
+                Try
+                    DeleteSetting("RentaDor")
+                Catch ex As ArgumentException
+                End Try
+                IO.File.Delete("c:\rentador_ap.dat")
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    f.Hide()
+                Next
+            End Sub)
+    End Sub
+
+    Public Function Run(Of T)(f As Func(Of T)) As T
+        Return CType(ui.Invoke(f), T)
+    End Function
+
+    Public Sub Run(a As Action)
+        ui.Invoke(a)
+    End Sub
+
+    'starts what shows a modal window (ShowDialog, MsgBox) without waiting for it
+    Public Sub Post(a As Action)
+        ui.BeginInvoke(a)
+    End Sub
+
+    'answers the message box that the program shows, and gives its text
+    Public Function Answer(result As DialogResult) As String
+        Dim text As String = Nothing
+        WaitFor(Function()
+                    text = Run(Function()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                                           f.DialogResult = result
+                                           Return CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                                       End If
+                                   Next
+                                   Return Nothing
+                               End Function)
+                    Return text IsNot Nothing
+                End Function, 10)
+        Return text
+    End Function
+
+    Public Function WaitFor(condition As Func(Of Boolean), seconds As Integer) As Boolean
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(seconds)
+        Do Until condition()
+            If DateTime.Now > deadline Then Return False
+            Thread.Sleep(100)
+        Loop
+        Return True
+    End Function
+
+    'the service's account, as the stand-in keeps it
+    Public Function Account() As ReadNotice.Account
+        Return ReadNotice.Service.Accounts(Email)
+    End Function
+
+    'signs in through frmLogin as the user does
+    Public Sub SignIn()
+        Run(Sub()
+                Forms.frmLogin.tbEmail.Text = Email
+                Forms.frmLogin.tbPassword.Text = Password
+                Forms.frmLogin.btnSignIn.PerformClick()
+            End Sub)
+    End Sub
+End Module
