@@ -28,7 +28,8 @@ Public Class frmLogin
             SaveSetting("RentaDor", "Auth", "Password", tbPassword.Text)
 
             'the switches show the saved settings
-            Form1.cbOnOff.Checked = GetSetting("RentaDor", "Settings", "enabled", "true")
+            If GetSetting("RentaDor", "Settings", "enabled", "") = "" Then SaveSetting("RentaDor", "Settings", "enabled", "true")
+            Form1.cbOnOff.Checked = GetSetting("RentaDor", "Settings", "enabled", "")
             Form1.cbFooter.Checked = GetSetting("RentaDor", "Settings", "hidefooter", "") = "1"
             Form1.cbFooter.Enabled = ispremium = "1"
 

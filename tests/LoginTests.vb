@@ -40,4 +40,22 @@ Public Class LoginTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TheStartSignsInWithTheSavedCredentialsAndQuitEndsTheProgram()
+        Run(Sub()
+                SaveSetting("RentaDor", "Auth", "Email", Email)
+                SaveSetting("RentaDor", "Auth", "Password", Password)
+            End Sub)
+        Dim ended As Boolean = False
+        Post(Sub()
+                 Forms.frmLogin.Dispose()
+                 Dim program As New rentador.My.MyApplication()
+                 program.Run({})
+                 ended = True
+             End Sub)
+        Assert.True(WaitFor(Function() Run(Function() Forms.Form1.Visible And Not Forms.frmLogin.Visible And Forms.frmLogin.tbEmail.Text = Email), 10))
+        Post(Sub() Forms.Form1.QuitRentaDorToolStripMenuItem.PerformClick())
+        Assert.True(WaitFor(Function() ended, 10))
+    End Sub
+
 End Class

@@ -22,19 +22,27 @@ Public Module TestApp
 
     Public Sub Start()
         If ui IsNot Nothing Then Return
-        ReadNotice.Service.Start({Email, Password})
-        Dim smtp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & SmtpPort & " -c aiosmtpd.handlers.Mailbox " & Maildir) With {.UseShellExecute = False})
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() smtp.Kill()
         Dim ready As New ManualResetEvent(False)
+        Dim failure As Exception = Nothing
         Dim thread As New Thread(Sub()
-                                     ui = New Control()
-                                     ui.CreateControl()
+                                     Try
+                                         ui = New Control()
+                                         ui.CreateControl()
+                                     Catch ex As Exception
+                                         failure = ex
+                                     End Try
                                      ready.Set()
-                                     Application.Run()
+                                     Do 'the program's own start, run in a test, ends the loop when it quits
+                                         Application.Run()
+                                     Loop
                                  End Sub)
         thread.IsBackground = True
         thread.Start()
-        ready.WaitOne()
+        If Not ready.WaitOne(30000) Then Throw New TimeoutException("the UI thread did not start")
+        If failure IsNot Nothing Then Throw failure
+        ReadNotice.Service.Start({Email, Password})
+        Dim smtp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & SmtpPort & " -c aiosmtpd.handlers.Mailbox " & Maildir) With {.UseShellExecute = False})
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() smtp.Kill()
         WaitFor(Function() IO.Directory.Exists(Maildir), 10)
     End Sub
 
@@ -47,7 +55,7 @@ Public Module TestApp
                 Catch ex As ArgumentException
                 End Try
                 IO.File.Delete("c:\rentador_ap.dat")
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not o.InvokeRequired).ToList()
                     f.Hide()
                 Next
             End Sub)
