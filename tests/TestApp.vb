@@ -106,9 +106,24 @@ Public Module TestApp
         Return ReadNotice.Service.Accounts(Email)
     End Function
 
+    'saves an account through frmManageAccount, whose Save starts its listener
+    Public Sub SaveAccount(localPort As Integer)
+        Run(Sub()
+                Forms.frmManageAccount.Show()
+                Forms.frmManageAccount.tbEmail.Text = "me@mail.example"
+                Forms.frmManageAccount.tbSMTP.Text = "127.0.0.1"
+                Forms.frmManageAccount.tbUsername.Text = "me"
+                Forms.frmManageAccount.tbPassword.Text = "smtp secret"
+                Forms.frmManageAccount.tbPort.Text = CStr(SmtpPort)
+                Forms.frmManageAccount.tbLocalPort.Text = CStr(localPort)
+                Forms.frmManageAccount.btnSaveChanges.PerformClick()
+            End Sub)
+    End Sub
+
     'signs in through frmLogin as the user does
     Public Sub SignIn()
         Run(Sub()
+                Forms.frmLogin.Show()
                 Forms.frmLogin.tbEmail.Text = Email
                 Forms.frmLogin.tbPassword.Text = Password
                 Forms.frmLogin.btnSignIn.PerformClick()

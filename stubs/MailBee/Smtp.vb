@@ -47,8 +47,9 @@ Namespace SmtpMail
 
         Public Sub LoadMessage(filename As String)
             mime = MimeMessage.Load(filename)
-            html = mime.HtmlBody
-            plain = mime.TextBody
+            'the file is SMTP data, whose lines end in CR LF; MimeKit gives the text with LF alone
+            html = mime.HtmlBody?.Replace(vbLf, vbCrLf)
+            plain = mime.TextBody?.Replace(vbLf, vbCrLf)
         End Sub
 
         Public Property BodyHtmlText As String
