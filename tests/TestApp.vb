@@ -120,6 +120,25 @@ Public Module TestApp
             End Sub)
     End Sub
 
+    'a message of the account tagged, then opened by its recipient, as the service sees them
+    Public Sub Opened(recipient As String, subject As String)
+        Dim hash As String = Guid.NewGuid().ToString("N")
+        Using wc As New WebClient
+            wc.DownloadString("http://www.readnotice.example/sw_tag.php?e=" & Email & "&p=" & Uri.EscapeDataString(Password) & "&h=" & hash & "&subject=" & Uri.EscapeDataString(subject) & "&sender=me&recipient=" & Uri.EscapeDataString(recipient))
+            wc.DownloadData("http://www.readnotice.example/imgtag.php?h=" & hash)
+        End Using
+    End Sub
+
+    Public Function VisiblePopups() As List(Of rentador.frmPopup)
+        Return Application.OpenForms.OfType(Of rentador.frmPopup).Where(Function(p) p.Visible).ToList()
+    End Function
+
+    'shows a modal window without waiting for it
+    Public Function ShowModal(click As Action, window As Func(Of Form)) As Boolean
+        Post(click)
+        Return WaitFor(Function() Run(Function() window().Visible), 10)
+    End Function
+
     'signs in through frmLogin as the user does
     Public Sub SignIn()
         Run(Sub()
