@@ -12,6 +12,7 @@ Public Module TestApp
     Public Const SmtpPort As Integer = 2525
     Public ReadOnly Maildir As String = IO.Path.Combine(IO.Path.GetTempPath(), "rentador-tests-" & Guid.NewGuid().ToString("N"))
     Private ui As Control
+    Private smtp As Process
 
     'the program's default form instances, which belong to the UI thread: use them inside Run
     Friend ReadOnly Property Forms As rentador.My.MyProject.MyForms
@@ -41,8 +42,8 @@ Public Module TestApp
         If Not ready.WaitOne(30000) Then Throw New TimeoutException("the UI thread did not start")
         If failure IsNot Nothing Then Throw failure
         ReadNotice.Service.Start({Email, Password})
-        Dim smtp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & SmtpPort & " -c aiosmtpd.handlers.Mailbox " & Maildir) With {.UseShellExecute = False})
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() smtp.Kill()
+        'aiosmtpd ends with this process, when its standard input closes
+        smtp = Process.Start(New ProcessStartInfo("/bin/sh", "-c ""/usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:" & SmtpPort & " -c aiosmtpd.handlers.Mailbox " & Maildir & " & read x; kill $!""") With {.UseShellExecute = False, .RedirectStandardInput = True})
         WaitFor(Function() IO.Directory.Exists(Maildir), 10)
     End Sub
 
@@ -135,6 +136,8 @@ Public Module TestApp
 
     'shows a modal window without waiting for it
     Public Function ShowModal(click As Action, window As Func(Of Form)) As Boolean
+        'a dialog that was just closed ends its modal loop first
+        WaitFor(Function() Run(Function() Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal)), 10)
         Post(click)
         Return WaitFor(Function() Run(Function() window().Visible), 10)
     End Function
