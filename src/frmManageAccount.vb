@@ -86,7 +86,7 @@ Public Class frmManageAccount
             cbSSL.CheckState = CheckState.Unchecked
 
             frmAccounts.refreshAccountsList()
-            Me.Hide()
+            Me.Close()
 
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "Error")

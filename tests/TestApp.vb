@@ -56,8 +56,11 @@ Public Module TestApp
                 Catch ex As ArgumentException
                 End Try
                 IO.File.Delete("c:\rentador_ap.dat")
+                SyncLock ReadNotice.Service.Accounts
+                    Account().Messages.Clear()
+                End SyncLock
                 For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) Not o.InvokeRequired).ToList()
-                    f.Hide()
+                    If f.Modal Then f.Close() Else f.Hide()
                 Next
             End Sub)
     End Sub
@@ -137,7 +140,7 @@ Public Module TestApp
     'shows a modal window without waiting for it
     Public Function ShowModal(click As Action, window As Func(Of Form)) As Boolean
         'a dialog that was just closed ends its modal loop first
-        WaitFor(Function() Run(Function() Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal)), 10)
+        WaitFor(Function() Run(Function() Not window().Modal), 10)
         Post(click)
         Return WaitFor(Function() Run(Function() window().Visible), 10)
     End Function
