@@ -19,10 +19,9 @@ Public Class CommandCenterTests
                 Forms.Form1.cbFooter.Checked = False
                 Assert.Equal("0", GetSetting("RentaDor", "Settings", "hidefooter", ""))
                 Forms.Form1.cbEmailNotify.Checked = True
+                Assert.True(Account().Notifications)
                 Forms.Form1.cbEmailNotify.Checked = False
                 Assert.False(Account().Notifications)
-                Forms.Form1.cbEmailNotify.Checked = True
-                Assert.True(Account().Notifications)
             End Sub)
     End Sub
 

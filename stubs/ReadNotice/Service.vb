@@ -14,7 +14,7 @@ End Class
 Public Class Account
     Public Password As String
     Public Premium As Boolean
-    Public Notifications As Boolean = True
+    Public Notifications As Boolean 'off, as the Command Center's switch starts
     Public ReadOnly Messages As New List(Of TrackedMessage)
 End Class
 
