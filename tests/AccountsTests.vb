@@ -16,14 +16,6 @@ Public Class AccountsTests
         Return If(IO.File.Exists("c:\rentador_ap.dat"), IO.File.ReadAllLines("c:\rentador_ap.dat"), {})
     End Function
 
-    Private Shared Sub Fill(email As String, smtp As String)
-        Forms.frmManageAccount.tbEmail.Text = email
-        Forms.frmManageAccount.tbSMTP.Text = smtp
-        Forms.frmManageAccount.tbUsername.Text = "me"
-        Forms.frmManageAccount.tbPassword.Text = "smtp secret"
-        Forms.frmManageAccount.tbPort.Text = CStr(SmtpPort)
-    End Sub
-
     <Fact>
     Public Sub AnAccountIsAddedCheckedSavedEditedAndRemoved()
         Assert.True(ShowModal(Sub() Forms.frmAccounts.btnAdd.PerformClick(), Function() Forms.frmManageAccount))

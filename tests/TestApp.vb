@@ -114,14 +114,19 @@ Public Module TestApp
     Public Sub SaveAccount(localPort As Integer)
         Run(Sub()
                 Forms.frmManageAccount.Show()
-                Forms.frmManageAccount.tbEmail.Text = "me@mail.example"
-                Forms.frmManageAccount.tbSMTP.Text = "127.0.0.1"
-                Forms.frmManageAccount.tbUsername.Text = "me"
-                Forms.frmManageAccount.tbPassword.Text = "smtp secret"
-                Forms.frmManageAccount.tbPort.Text = CStr(SmtpPort)
+                Fill("me@mail.example", "127.0.0.1")
                 Forms.frmManageAccount.tbLocalPort.Text = CStr(localPort)
                 Forms.frmManageAccount.btnSaveChanges.PerformClick()
             End Sub)
+    End Sub
+
+    'fills frmManageAccount's fields but the local port, with aiosmtpd as the SMTP server
+    Public Sub Fill(email As String, smtp As String)
+        Forms.frmManageAccount.tbEmail.Text = email
+        Forms.frmManageAccount.tbSMTP.Text = smtp
+        Forms.frmManageAccount.tbUsername.Text = "me"
+        Forms.frmManageAccount.tbPassword.Text = "smtp secret"
+        Forms.frmManageAccount.tbPort.Text = CStr(SmtpPort)
     End Sub
 
     'a message of the account tagged, then opened by its recipient, as the service sees them
