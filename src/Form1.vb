@@ -259,6 +259,7 @@ Public Class Form1
 
             End While
 
+        Catch e As ThreadAbortException
         Catch e As Exception
             Console.WriteLine(e.ToString())
             MsgBox(e.Message, MsgBoxStyle.Critical, "Error")

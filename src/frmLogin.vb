@@ -50,4 +50,9 @@ Public Class frmLogin
         End Try
     End Sub
 
+    Private Sub frmLogin_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        'the tray icon goes with the program, as at sign out
+        Form1.trayIcon.Visible = False
+    End Sub
+
 End Class
