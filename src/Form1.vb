@@ -59,7 +59,7 @@ Public Class Form1
 
         Dim sUrlEncodedPass As String = System.Web.HttpUtility.UrlEncode(sPass)
 
-        wbMain.Navigate("http://www.readnotice.example/sw_main.php?e=" & sEmail & "&p=" & sUrlEncodedPass)
+        wbMain.Navigate("http://www.readnotice.example/sw_main.php?e=" & System.Web.HttpUtility.UrlEncode(sEmail) & "&p=" & sUrlEncodedPass)
 
         'check for read emails
         checkForReadEmails()
@@ -67,6 +67,7 @@ Public Class Form1
 
     Public Sub StartListening()
         Dim bytes As [Byte]() = New [Byte](1024) {}
+        Dim data As String = Nothing
 
         Dim listener As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
         Dim localAddress As IPAddress = IPAddress.Parse("127.0.0.1")
@@ -79,21 +80,23 @@ Public Class Form1
             While True
                 Console.WriteLine("Thread started. Waiting for connection..")
                 Dim handler As Socket = listener.Accept()
+                Try
                 Console.WriteLine("Incoming connection..")
                 Dim intLen As Integer
                 Dim recipient As String
-                Dim email As String
+                Dim email As String = Nothing
 
                 handler.Send(System.Text.Encoding.ASCII.GetBytes("220 Test SMTP Service ready" & Chr(13) & Chr(10)))
                 While True
                     bytes = New [Byte](1024) {}
                     handler.ReceiveTimeout = 30000
                     intLen = handler.Receive(bytes)
+                    If intLen = 0 Then Exit While
                     data = System.Text.Encoding.ASCII.GetString(bytes, 0, intLen)
                     Console.WriteLine("Text received : {0}", data)
 
                     'parse to get command
-                    Dim scmd As String = data.Substring(0, 4).ToUpper
+                    Dim scmd As String = Mid(data, 1, 4).ToUpper
                     Select Case scmd
                         Case "HELO"
                             handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & Chr(13) & Chr(10)))
@@ -117,6 +120,7 @@ Public Class Form1
                                     Exit While
                                 End If
                                 intLen = handler.Receive(bytes)
+                                If intLen = 0 Then Exit Try
                                 data = System.Text.Encoding.ASCII.GetString(bytes, 0, intLen)
                             End While
 
@@ -127,6 +131,7 @@ Public Class Form1
                 handler.Shutdown(SocketShutdown.Both)
                 handler.Close()
                 log("Connection closed")
+                If email = Nothing Then Continue While
 
 
                 ' Set port
@@ -184,9 +189,9 @@ Public Class Form1
                 SMT.SmtpServers.Add(SS)
 
                 'load the message
-                System.IO.File.WriteAllText("c:\tmp_rentador.txt", email)
-                SMT.Message.LoadMessage("c:\tmp_rentador.txt")
-                System.IO.File.Delete("c:\tmp_rentador.txt")
+                System.IO.File.WriteAllText("c:\tmp_rentador" & sPort & ".txt", email)
+                SMT.Message.LoadMessage("c:\tmp_rentador" & sPort & ".txt")
+                System.IO.File.Delete("c:\tmp_rentador" & sPort & ".txt")
 
                 'get the body
                 Dim sBodyHtml As String = SMT.Message.BodyHtmlText
@@ -222,7 +227,9 @@ Public Class Form1
 
                 'add footer
                 If GetSetting("RentaDor", "Settings", "enabled", "") Then
-                    sBodyHtml = sBodyHtml.Insert(sBodyHtml.IndexOf("</body>"), sFooter)
+                    Dim iBodyEnd As Integer = sBodyHtml.IndexOf("</body>", StringComparison.OrdinalIgnoreCase)
+                    If iBodyEnd < 0 Then iBodyEnd = sBodyHtml.Length
+                    sBodyHtml = sBodyHtml.Insert(iBodyEnd, sFooter)
                 End If
 
 
@@ -250,19 +257,28 @@ Public Class Form1
                 If GetSetting("RentaDor", "Settings", "enabled", "") Then
 
                     'post http request
-                    Dim sResult As String = wc.DownloadString("http://www.readnotice.example/sw_tag.php?e=" & sEmail & "&p=" & sUrlEncodedPass & "&h=" & sDateTimeEncrypted & "&subject=" & System.Web.HttpUtility.UrlEncode(sSubject) & "&sender=" & System.Web.HttpUtility.UrlEncode(sSenderText) & "&recipient=" & System.Web.HttpUtility.UrlEncode(sRecipientText))
+                    Dim sResult As String = wc.DownloadString("http://www.readnotice.example/sw_tag.php?e=" & System.Web.HttpUtility.UrlEncode(sEmail) & "&p=" & sUrlEncodedPass & "&h=" & sDateTimeEncrypted & "&subject=" & System.Web.HttpUtility.UrlEncode(sSubject) & "&sender=" & System.Web.HttpUtility.UrlEncode(sSenderText) & "&recipient=" & System.Web.HttpUtility.UrlEncode(sRecipientText))
 
                     If Not sResult = "250 OK" Then
                         MsgBox(sResult)
                     End If
                 End If
 
+                Catch e As ThreadAbortException
+                Catch e As Exception
+                    Console.WriteLine(e.ToString())
+                    MsgBox(e.Message, MsgBoxStyle.Critical, "Error")
+                Finally
+                    handler.Close()
+                End Try
             End While
 
         Catch e As ThreadAbortException
         Catch e As Exception
             Console.WriteLine(e.ToString())
             MsgBox(e.Message, MsgBoxStyle.Critical, "Error")
+        Finally
+            listener.Close()
         End Try
 
     End Sub
@@ -421,7 +437,7 @@ Public Class Form1
             If sEmail = "" Then Return Nothing
 
             Dim wc As New WebClient
-            Dim sResult As String = wc.DownloadString("http://www.readnotice.example/sw.php?a=checkforread&e=" & sEmail & "&p=" & sUrlEncodedPass)
+            Dim sResult As String = wc.DownloadString("http://www.readnotice.example/sw.php?a=checkforread&e=" & System.Web.HttpUtility.UrlEncode(sEmail) & "&p=" & sUrlEncodedPass)
             If Not sResult = "250 OK" Then
                 If Not GetSetting("RentaDor", "Settings", "enable_popups", "") = "0" Then
                     'the popup message form
@@ -490,9 +506,9 @@ Public Class Form1
         Dim sResult As String
 
         If cbEmailNotify.CheckState = CheckState.Checked Then
-            sResult = wc.DownloadString("http://www.readnotice.example/sw.php?a=changeemailnotificationstatus&e=" & sEmail & "&p=" & sUrlEncodedPass & "&notifications=1")
+            sResult = wc.DownloadString("http://www.readnotice.example/sw.php?a=changeemailnotificationstatus&e=" & System.Web.HttpUtility.UrlEncode(sEmail) & "&p=" & sUrlEncodedPass & "&notifications=1")
         Else
-            sResult = wc.DownloadString("http://www.readnotice.example/sw.php?a=changeemailnotificationstatus&e=" & sEmail & "&p=" & sUrlEncodedPass & "&notifications=0")
+            sResult = wc.DownloadString("http://www.readnotice.example/sw.php?a=changeemailnotificationstatus&e=" & System.Web.HttpUtility.UrlEncode(sEmail) & "&p=" & sUrlEncodedPass & "&notifications=0")
         End If
     End Sub
 

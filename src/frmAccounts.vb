@@ -81,8 +81,8 @@ Public Class frmAccounts
     End Sub
 
     Private Sub lbAccounts_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lbAccounts.SelectedIndexChanged
-        btnEdit.Enabled = True
-        btnRemove.Enabled = True
+        btnEdit.Enabled = lbAccounts.SelectedIndex <> -1
+        btnRemove.Enabled = lbAccounts.SelectedIndex <> -1
     End Sub
 
     Private Sub btnEdit_Click(sender As Object, e As EventArgs) Handles btnEdit.Click
@@ -146,7 +146,7 @@ Public Class frmAccounts
 
                 For Each l As String In list
 
-                    If l.Contains(email) Then
+                    If l.StartsWith(email & "||") Then
                         'remove this one..
                     Else
                         'add to list if its not the current one..

@@ -20,7 +20,7 @@ Public Class frmLogin
 
             'the service answers the premium flag, or its message
             Dim wc As New WebClient
-            Dim sResult As String = wc.DownloadString("http://www.readnotice.example/sw.php?a=login&e=" & tbEmail.Text & "&p=" & System.Web.HttpUtility.UrlEncode(tbPassword.Text))
+            Dim sResult As String = wc.DownloadString("http://www.readnotice.example/sw.php?a=login&e=" & System.Web.HttpUtility.UrlEncode(tbEmail.Text) & "&p=" & System.Web.HttpUtility.UrlEncode(tbPassword.Text))
             If sResult <> "0" And sResult <> "1" Then Err.Raise(1, , sResult)
 
             ispremium = sResult

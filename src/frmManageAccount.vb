@@ -115,7 +115,7 @@ Public Class frmManageAccount
         Dim csDecrypt As New System.Security.Cryptography.CryptoStream(msDecrypt, decryptor, System.Security.Cryptography.CryptoStreamMode.Read)
 
         csDecrypt.Read(DecryptedBytes, 0, DecryptedBytes.Length)
-        Return System.Text.Encoding.ASCII.GetString(DecryptedBytes)
+        Return System.Text.Encoding.ASCII.GetString(DecryptedBytes).TrimEnd(Chr(0))
     End Function
 
     Public Function EncryptRJ256(ByVal prm_key As String, ByVal prm_iv As String, ByVal prm_text_to_encrypt As String)

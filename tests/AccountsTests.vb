@@ -45,7 +45,12 @@ Public Class AccountsTests
             End Sub)
         Assert.True(Listening(7500))
 
-        Run(Sub() Forms.frmAccounts.lbAccounts.SelectedIndex = 0)
+        Run(Sub()
+                Forms.frmAccounts.lbAccounts.SelectedIndex = 0
+                Forms.frmAccounts.lbAccounts.SelectedIndex = -1
+                Assert.False(Forms.frmAccounts.btnEdit.Enabled Or Forms.frmAccounts.btnRemove.Enabled)
+                Forms.frmAccounts.lbAccounts.SelectedIndex = 0
+            End Sub)
         Assert.True(ShowModal(Sub() Forms.frmAccounts.btnEdit.PerformClick(), Function() Forms.frmManageAccount))
         Run(Sub()
                 Assert.Equal("me@mail.example", Forms.frmManageAccount.tbEmail.Text)

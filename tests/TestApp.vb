@@ -7,7 +7,8 @@ Imports System.Threading
 'Runs the program's forms on one thread with a message loop, as the program does, beside the
 'read-notice stand-in (in this process) and aiosmtpd as the account's SMTP server.
 Public Module TestApp
-    Public Const Email As String = "user@example.com"
+    'the plus goes to the service encoded, as the password's space and ampersand do
+    Public Const Email As String = "user+tag@example.com"
     Public Const Password As String = "pa ss&word"
     Public Const SmtpPort As Integer = 2525
     Public ReadOnly Maildir As String = IO.Path.Combine(IO.Path.GetTempPath(), "rentador-tests-" & Guid.NewGuid().ToString("N"))
@@ -133,7 +134,7 @@ Public Module TestApp
     Public Sub Opened(recipient As String, subject As String)
         Dim hash As String = Guid.NewGuid().ToString("N")
         Using wc As New WebClient
-            wc.DownloadString("http://www.readnotice.example/sw_tag.php?e=" & Email & "&p=" & Uri.EscapeDataString(Password) & "&h=" & hash & "&subject=" & Uri.EscapeDataString(subject) & "&sender=me&recipient=" & Uri.EscapeDataString(recipient))
+            wc.DownloadString("http://www.readnotice.example/sw_tag.php?e=" & Uri.EscapeDataString(Email) & "&p=" & Uri.EscapeDataString(Password) & "&h=" & hash & "&subject=" & Uri.EscapeDataString(subject) & "&sender=me&recipient=" & Uri.EscapeDataString(recipient))
             wc.DownloadData("http://www.readnotice.example/imgtag.php?h=" & hash)
         End Using
     End Sub
