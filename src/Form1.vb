@@ -86,7 +86,7 @@ Public Class Form1
                 Dim recipient As String
                 Dim email As String = Nothing
 
-                handler.Send(System.Text.Encoding.ASCII.GetBytes("220 Test SMTP Service ready" & Chr(13) & Chr(10)))
+                handler.Send(System.Text.Encoding.ASCII.GetBytes("220 Test SMTP Service ready" & vbCrLf))
                 While True
                     bytes = New [Byte](1024) {}
                     handler.ReceiveTimeout = 30000
@@ -99,24 +99,24 @@ Public Class Form1
                     Dim scmd As String = Mid(data, 1, 4).ToUpper
                     Select Case scmd
                         Case "HELO"
-                            handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & Chr(13) & Chr(10)))
+                            handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & vbCrLf))
                         Case "EHLO"
-                            handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & Chr(13) & Chr(10)))
+                            handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & vbCrLf))
                         Case "MAIL"
-                            handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & Chr(13) & Chr(10)))
+                            handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & vbCrLf))
                         Case "RCPT"
                             recipient = data.Substring(8).Trim
-                            handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & Chr(13) & Chr(10)))
+                            handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & vbCrLf))
                         Case "DATA"
-                            handler.Send(System.Text.Encoding.ASCII.GetBytes("354 Start mail input" & Chr(13) & Chr(10)))
+                            handler.Send(System.Text.Encoding.ASCII.GetBytes("354 Start mail input" & vbCrLf))
                         Case "QUIT"
-                            handler.Send(System.Text.Encoding.ASCII.GetBytes("221 Service closing transmission channel" & Chr(13) & Chr(10)))
+                            handler.Send(System.Text.Encoding.ASCII.GetBytes("221 Service closing transmission channel" & vbCrLf))
                             Exit While
                         Case Else
                             email = ""
                             While True
                                 email = email & data
-                                If email.Contains(Chr(13) & Chr(10) & "." & Chr(13) & Chr(10)) Then
+                                If email.Contains(vbCrLf & "." & vbCrLf) Then
                                     Exit While
                                 End If
                                 intLen = handler.Receive(bytes)
@@ -124,7 +124,7 @@ Public Class Form1
                                 data = System.Text.Encoding.ASCII.GetString(bytes, 0, intLen)
                             End While
 
-                            handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & Chr(13) & Chr(10)))
+                            handler.Send(System.Text.Encoding.ASCII.GetBytes("250 OK" & vbCrLf))
                     End Select
                 End While
 
@@ -205,13 +205,13 @@ Public Class Form1
                     sBodyHtml = "<html>" & sBodyHtml & "</html>"
 
                     'remove the newline period when sending as plain text
-                    sBodyHtml = Replace(sBodyHtml, Chr(13) & Chr(10) & "." & Chr(13) & Chr(10), Nothing)
-                    sBodyHtml = Replace(sBodyHtml, Chr(13) & Chr(10), "<br/>")
+                    sBodyHtml = Replace(sBodyHtml, vbCrLf & "." & vbCrLf, Nothing)
+                    sBodyHtml = Replace(sBodyHtml, vbCrLf, "<br/>")
                 End If
 
                 'remove the newline period when sending as plain text
-                sBodyPlain = Replace(sBodyPlain, Chr(13) & Chr(10) & "." & Chr(13) & Chr(10), Nothing)
-                sBodyHtml = Replace(sBodyHtml, Chr(13) & Chr(10) & "." & Chr(13) & Chr(10), Nothing)
+                sBodyPlain = Replace(sBodyPlain, vbCrLf & "." & vbCrLf, Nothing)
+                sBodyHtml = Replace(sBodyHtml, vbCrLf & "." & vbCrLf, Nothing)
 
 
                 'get datetime
@@ -441,7 +441,7 @@ Public Class Form1
             If Not sResult = "250 OK" Then
                 If Not GetSetting("RentaDor", "Settings", "enable_popups", "") = "0" Then
                     'the popup message form
-                    Dim msgParts() As String = Split(sResult, Chr(13) & Chr(10))
+                    Dim msgParts() As String = Split(sResult, vbCrLf)
                     Dim xPos As Integer = Screen.PrimaryScreen.WorkingArea.Width - frmPopup.Width
                     Dim yPos As Integer = Screen.PrimaryScreen.WorkingArea.Height - frmPopup.Height
                     For Each s As String In msgParts
