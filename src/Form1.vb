@@ -5,7 +5,6 @@ Imports System.Net.Sockets
 Public Class Form1
 
     Public Shared threadport As Integer
-    Public Shared data As String = Nothing
 
     Private Sub Form1_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         trayIcon.Visible = True
@@ -32,11 +31,9 @@ Public Class Form1
         Dim filename = "c:\rentador_ap.dat"
         If System.IO.File.Exists(filename) Then
             Dim objReader As New System.IO.StreamReader(filename)
-            Dim i As Integer = 0
             Dim mylist As New ArrayList
             Do While objReader.Peek() <> -1
-                Dim tmp = objReader.ReadLine()
-                mylist.Add(tmp)
+                mylist.Add(objReader.ReadLine())
             Loop
             objReader.Close()
 
@@ -135,8 +132,7 @@ Public Class Form1
 
 
                 ' Set port
-                Dim sPort As Integer
-                sPort = localEndPoint.Port.ToString()
+                Dim iPort As Integer = localEndPoint.Port
 
 
                 'find out which sender, from saved configs (targeting the intercept port returns the sender we use to send via SMTP)
@@ -144,8 +140,7 @@ Public Class Form1
                 Dim filename = "c:\rentador_ap.dat"
                 If System.IO.File.Exists(filename) Then
                     Dim objReader As New System.IO.StreamReader(filename)
-                    Dim i As Integer = 0
-                    Dim mylist As New ArrayList
+                            Dim mylist As New ArrayList
                     Do While objReader.Peek() <> -1
                         mylist.Add(objReader.ReadLine())
                     Loop
@@ -153,9 +148,7 @@ Public Class Form1
 
                     For Each s As String In mylist
                         Dim parts() As String = Split(s, "||")
-                        Dim tmpval As String
-                        tmpval = parts(1)
-                        If sPort = tmpval Then
+                        If iPort = parts(1) Then
                             MailSender = parts(0)
                         End If
                     Next
@@ -189,9 +182,9 @@ Public Class Form1
                 SMT.SmtpServers.Add(SS)
 
                 'load the message
-                System.IO.File.WriteAllText("c:\tmp_rentador" & sPort & ".txt", email)
-                SMT.Message.LoadMessage("c:\tmp_rentador" & sPort & ".txt")
-                System.IO.File.Delete("c:\tmp_rentador" & sPort & ".txt")
+                System.IO.File.WriteAllText("c:\tmp_rentador" & iPort & ".txt", email)
+                SMT.Message.LoadMessage("c:\tmp_rentador" & iPort & ".txt")
+                System.IO.File.Delete("c:\tmp_rentador" & iPort & ".txt")
 
                 'get the body
                 Dim sBodyHtml As String = SMT.Message.BodyHtmlText
@@ -345,10 +338,8 @@ Public Class Form1
     Function DecryptRJ256(ByVal prm_key As String, ByVal prm_iv As String, ByVal prm_text_to_decrypt As String)
         Dim AES As New System.Security.Cryptography.RijndaelManaged
         Dim Key, IV, inputData As Byte()
-        Dim outputData As String
         Dim DecryptionStream As System.Security.Cryptography.CryptoStream
         Dim encryptedText As System.IO.MemoryStream
-        outputData = prm_text_to_decrypt
         AES.Padding = System.Security.Cryptography.PaddingMode.Zeros
         AES.Mode = System.Security.Cryptography.CipherMode.CBC
         AES.KeySize = 256
@@ -356,21 +347,19 @@ Public Class Form1
         Key = System.Text.Encoding.ASCII.GetBytes(prm_key)
         IV = System.Text.Encoding.ASCII.GetBytes(prm_iv)
         Dim Decryptor As System.Security.Cryptography.ICryptoTransform = AES.CreateDecryptor(Key, IV)
-        inputData = Convert.FromBase64String(outputData)
-        Dim InputByte(inputData.Length) As Byte
+        inputData = Convert.FromBase64String(prm_text_to_decrypt)
+        Dim DecryptedBytes(inputData.Length) As Byte
         encryptedText = New System.IO.MemoryStream(inputData)
         DecryptionStream = New System.Security.Cryptography.CryptoStream(encryptedText, Decryptor, System.Security.Cryptography.CryptoStreamMode.Read)
-        DecryptionStream.Read(InputByte, 0, InputByte.Length)
-        Return System.Text.Encoding.ASCII.GetString(InputByte).TrimEnd(Chr(0))
+        DecryptionStream.Read(DecryptedBytes, 0, DecryptedBytes.Length)
+        Return System.Text.Encoding.ASCII.GetString(DecryptedBytes).TrimEnd(Chr(0))
     End Function
 
     Function EncryptRJ256(ByVal prm_key As String, ByVal prm_iv As String, ByVal prm_text_to_encrypt As String)
         Dim AES As New System.Security.Cryptography.RijndaelManaged
-        Dim plainText As System.IO.MemoryStream
+        Dim encryptedText As System.IO.MemoryStream
         Dim CryptoStream As System.Security.Cryptography.CryptoStream
-        Dim outputData As String
         Dim InputData, Key, IV As Byte()
-        outputData = prm_text_to_encrypt
         AES.Padding = System.Security.Cryptography.PaddingMode.Zeros
         AES.Mode = System.Security.Cryptography.CipherMode.CBC
         AES.KeySize = 256
@@ -378,13 +367,12 @@ Public Class Form1
         Key = System.Text.Encoding.ASCII.GetBytes(prm_key)
         IV = System.Text.Encoding.ASCII.GetBytes(prm_iv)
         Dim Encryptor As System.Security.Cryptography.ICryptoTransform = AES.CreateEncryptor(Key, IV)
-        plainText = New System.IO.MemoryStream
-        CryptoStream = New System.Security.Cryptography.CryptoStream(plainText, Encryptor, System.Security.Cryptography.CryptoStreamMode.Write)
-        InputData = System.Text.Encoding.ASCII.GetBytes(outputData)
+        encryptedText = New System.IO.MemoryStream
+        CryptoStream = New System.Security.Cryptography.CryptoStream(encryptedText, Encryptor, System.Security.Cryptography.CryptoStreamMode.Write)
+        InputData = System.Text.Encoding.ASCII.GetBytes(prm_text_to_encrypt)
         CryptoStream.Write(InputData, 0, InputData.Length)
         CryptoStream.FlushFinalBlock()
-        InputData = plainText.ToArray
-        Return System.Convert.ToBase64String(InputData)
+        Return System.Convert.ToBase64String(encryptedText.ToArray)
     End Function
 
     Private Sub ExitRentaDorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitRentaDorToolStripMenuItem.Click
