@@ -12,7 +12,6 @@ Public Class frmAccounts
         If System.IO.File.Exists(path) Then
 
             Dim sr As StreamReader = New StreamReader(path)
-            Dim counter As Integer = 0
             Dim list As ArrayList = New ArrayList()
 
             Do While sr.Peek <> -1
@@ -88,7 +87,6 @@ Public Class frmAccounts
     Private Sub btnEdit_Click(sender As Object, e As EventArgs) Handles btnEdit.Click
 
         Dim email As String = lbAccounts.SelectedItem
-        Dim encryptedpass As String
         Dim details As String = GetSetting("RentaDor", "Accounts", email, "")
         Dim arr() As String = Split(details, "||")
 
@@ -101,10 +99,7 @@ Public Class frmAccounts
         Dim decryptkey As String = "YOUR_32_CHAR_ENCRYPTION_KEY_HERE"
         Dim decryptIV As String = "YOUR_32_CHAR_INITIAL_VECTOR_HERE"
 
-        encryptedpass = arr(2)
-        encryptedpass = DecryptRJ256(decryptkey, decryptIV, encryptedpass)
-
-        rentador.frmManageAccount.tbPassword.Text = encryptedpass
+        rentador.frmManageAccount.tbPassword.Text = DecryptRJ256(decryptkey, decryptIV, arr(2))
 
         rentador.frmManageAccount.tbPort.Text = arr(3)
 
@@ -133,7 +128,6 @@ Public Class frmAccounts
             If System.IO.File.Exists(path) Then
 
                 Dim sr As StreamReader = New StreamReader(path)
-                Dim counter As Integer = 0
                 Dim list As ArrayList = New ArrayList()
 
                 Do While sr.Peek <> -1
@@ -188,10 +182,9 @@ Public Class frmAccounts
         IV = System.Text.Encoding.ASCII.GetBytes(prm_iv)
 
         Dim decryptor As ICryptoTransform = myRijndael.CreateDecryptor(key, IV)
-        Dim sEncrypted As String = prm_text_to_decrypt
         Dim fromEncrypt() As Byte
 
-        fromEncrypt = Convert.FromBase64String(sEncrypted)
+        fromEncrypt = Convert.FromBase64String(prm_text_to_decrypt)
 
         Dim msDecrypt As New IO.MemoryStream(fromEncrypt)
         Dim csDecrypt As New System.Security.Cryptography.CryptoStream(msDecrypt, decryptor, System.Security.Cryptography.CryptoStreamMode.Read)
@@ -206,11 +199,6 @@ Public Class frmAccounts
     End Function
 
     Function EncryptRJ256(ByVal prm_key As String, ByVal prm_iv As String, ByVal prm_text_to_encrypt As String)
-
-        Dim sToEncrypt As String
-
-        sToEncrypt = prm_text_to_encrypt
-
 
         Dim myRijndael As New Security.Cryptography.RijndaelManaged
 
@@ -232,7 +220,7 @@ Public Class frmAccounts
             CryptoStreamMode.Write)
         Dim toEncrypt() As Byte
 
-        toEncrypt = System.Text.ASCIIEncoding.ASCII.GetBytes(sToEncrypt)
+        toEncrypt = System.Text.ASCIIEncoding.ASCII.GetBytes(prm_text_to_encrypt)
 
         csEncrypt.Write(toEncrypt, 0, toEncrypt.Length)
         csEncrypt.FlushFinalBlock()

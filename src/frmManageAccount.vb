@@ -1,4 +1,4 @@
-Imports System.IO, System.Math
+Imports System.IO
 Imports System.Text
 
 Public Class frmManageAccount
@@ -6,11 +6,9 @@ Public Class frmManageAccount
     Private Sub frmManageAccount_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         tbEmail.Focus()
         If tbLocalPort.Text = vbNullString Then
-            Dim value As String = "c:\rentador_ap.dat"
-            Dim exists As Boolean = IO.File.Exists(value)
-            If exists = True Then
-                Dim sr As StreamReader = New StreamReader(value)
-                Dim cnt As Integer = 0
+            Dim path As String = "c:\rentador_ap.dat"
+            If IO.File.Exists(path) Then
+                Dim sr As StreamReader = New StreamReader(path)
                 Dim maxprt As Integer = 0
                 Dim arrData As New ArrayList()
                 Do While sr.Peek() <> -1
@@ -66,7 +64,6 @@ Public Class frmManageAccount
             SaveSetting("RentaDor", "Accounts", tbEmail.Text, tbSMTP.Text & "||" & tbUsername.Text & "||" & encstr & "||" & tbPort.Text & "||" & nssl & "||" & tbLocalPort.Text)
 
             Dim pth As String = "c:\rentador_ap.dat"
-            Dim exists As Boolean = IO.File.Exists(pth)
             Using writer As New StreamWriter(File.Open(pth, FileMode.Append))
 
                 Dim strFin As String = tbEmail.Text & "||" & tbLocalPort.Text
@@ -96,8 +93,6 @@ Public Class frmManageAccount
 
     Public Function DecryptRJ256(ByVal prm_key As String, ByVal prm_iv As String, ByVal prm_text_to_decrypt As String)
 
-        Dim plainText As String = prm_text_to_decrypt
-
         Dim RijndaelCipher As New System.Security.Cryptography.RijndaelManaged()
         RijndaelCipher.Padding = System.Security.Cryptography.PaddingMode.Zeros
         RijndaelCipher.Mode = System.Security.Cryptography.CipherMode.CBC
@@ -108,7 +103,7 @@ Public Class frmManageAccount
         Dim IV() As Byte = System.Text.Encoding.ASCII.GetBytes(prm_iv)
 
         Dim decryptor As System.Security.Cryptography.ICryptoTransform = RijndaelCipher.CreateDecryptor(Key, IV)
-        Dim encryptedBytes() As Byte = System.Convert.FromBase64String(plainText)
+        Dim encryptedBytes() As Byte = System.Convert.FromBase64String(prm_text_to_decrypt)
         Dim DecryptedBytes(encryptedBytes.Length) As Byte
 
         Dim msDecrypt As New IO.MemoryStream(encryptedBytes)
@@ -119,7 +114,6 @@ Public Class frmManageAccount
     End Function
 
     Public Function EncryptRJ256(ByVal prm_key As String, ByVal prm_iv As String, ByVal prm_text_to_encrypt As String)
-        Dim plainText As String = prm_text_to_encrypt
         Dim RijndaelCipher As New System.Security.Cryptography.RijndaelManaged()
         RijndaelCipher.Padding = System.Security.Cryptography.PaddingMode.Zeros
         RijndaelCipher.Mode = System.Security.Cryptography.CipherMode.CBC
@@ -134,7 +128,7 @@ Public Class frmManageAccount
         Dim msEncrypt As New System.IO.MemoryStream()
         Dim csEncrypt As New System.Security.Cryptography.CryptoStream(msEncrypt, encryptor, System.Security.Cryptography.CryptoStreamMode.Write)
 
-        Dim toEncrypt() As Byte = System.Text.Encoding.ASCII.GetBytes(plainText)
+        Dim toEncrypt() As Byte = System.Text.Encoding.ASCII.GetBytes(prm_text_to_encrypt)
 
         csEncrypt.Write(toEncrypt, 0, toEncrypt.Length)
         csEncrypt.FlushFinalBlock()
