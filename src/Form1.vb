@@ -140,7 +140,7 @@ Public Class Form1
                 Dim filename = "c:\rentador_ap.dat"
                 If System.IO.File.Exists(filename) Then
                     Dim objReader As New System.IO.StreamReader(filename)
-                            Dim mylist As New ArrayList
+                    Dim mylist As New ArrayList
                     Do While objReader.Peek() <> -1
                         mylist.Add(objReader.ReadLine())
                     Loop
